@@ -1,0 +1,3 @@
+Public Class frmOnMenu3
+
+End Class
