@@ -6,7 +6,7 @@ Imports PriorityOneSolutionsCommon
 Namespace PriorityOneSolutionsCustomControls
 
     Public Module CustomControlsModule
-        Public m_oServers As New Dictionary(Of String, UHMIClientWrapper)
+        Public m_oServers As New Dictionary(Of String, UHMIClientWrapper)(StringComparer.OrdinalIgnoreCase)
         Public DefaultServer As String = ""
     End Module
 
