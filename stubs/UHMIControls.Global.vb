@@ -194,15 +194,10 @@ Namespace UHMIControls.Global
     ''' </summary>
     Public Class frmSIGMALikeHeader
         Inherits Form
-        Private ReadOnly lblHeader As New Label With {.TextAlign = ContentAlignment.MiddleCenter, .Height = 30}
+        Private ReadOnly lblHeader As New Label With {.TextAlign = ContentAlignment.MiddleCenter, .Height = 30, .Dock = DockStyle.Top}
 
         Public Sub New()
             Controls.Add(lblHeader)
-        End Sub
-
-        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
-            MyBase.OnLoad(e)
-            ResizeSub()
         End Sub
 
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
@@ -214,7 +209,7 @@ Namespace UHMIControls.Global
         ''' Lays the header out again for the form's width.
         ''' </summary>
         Public Sub ResizeSub()
-            lblHeader.Width = ClientSize.Width
+            PerformLayout()
         End Sub
     End Class
 
