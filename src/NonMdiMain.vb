@@ -227,6 +227,10 @@ Public Class NonMdiMain
             Me.ControlBox = False
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
             Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+            oAutoMoveTimer = New System.Windows.Forms.Timer
+            AddHandler oAutoMoveTimer.Tick, AddressOf AutoMoveTimer_Tick
+            oAutoMoveTimer.Interval = 1000
+            oAutoMoveTimer.Enabled = True
         Else
             Me.Left = GetUserSetting("NonMdiMain", "Left", Me.Left)
             Me.Top = GetUserSetting("NonMdiMain", "Top", Me.Top)
