@@ -6,7 +6,7 @@ Imports UHMIControls.Global
 Public Class NonMdiMainTests
     Inherits UHMITest
 
-    Private Shared Function PrivateField(ByVal oMain As NonMdiMain, ByVal sName As String) As FieldInfo
+    Private Shared Function PrivateField(ByVal sName As String) As FieldInfo
         Return GetType(NonMdiMain).GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic)
     End Function
 
@@ -115,11 +115,11 @@ Public Class NonMdiMainTests
     <Fact>
     Public Sub MitQueryRunsOnATimerOnlyWithADsnAndAFailingQueryIsCaught()
         Using oMain As NonMdiMain = ShowMain()
-            Assert.Null(PrivateField(oMain, "oTimer").GetValue(oMain))
+            Assert.Null(PrivateField("oTimer").GetValue(oMain))
         End Using
         SetSystemValue("UHMI", "MitDSN", "Data Source=localhost,1;Connect Timeout=2;User ID=none;Password=none")
         Using oMain As NonMdiMain = ShowMain()
-            Dim oTimer As Timer = CType(PrivateField(oMain, "oTimer").GetValue(oMain), Timer)
+            Dim oTimer As Timer = CType(PrivateField("oTimer").GetValue(oMain), Timer)
             Assert.True(oTimer.Enabled)
             Assert.Equal(30000, oTimer.Interval)
             CallPrivate(oMain, "MitTimer_Tick", oTimer, EventArgs.Empty)
@@ -134,7 +134,7 @@ Public Class NonMdiMainTests
         SetUHMISetting("TestDiameterAdd", 8)
         Using oMain As NonMdiMain = ShowMain()
             Assert.False(oMain.tmrSimulate.Enabled)
-            PrivateField(oMain, "bRunSim").SetValue(oMain, True)
+            PrivateField("bRunSim").SetValue(oMain, True)
             Dim oClient As UHMIClient = CustomControlsModule.m_oServers("Line2").oUHMIClient
             CallPrivate(oMain, "tmrSimulate_Tick", Nothing, EventArgs.Empty)
             Assert.Equal(58, oClient.GetScaledTagValue("C2W_RW_DIAFB_IN"))
