@@ -72,29 +72,31 @@ Public Class NonMdiMain
 
         Try
             ' Only the first processor entry is read; a missing key or value logs nothing.
-            Dim oCpuKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Hardware\Description\System\CentralProcessor\0", Microsoft.Win32.RegistryKeyPermissionCheck.ReadSubTree)
-            If oCpuKey IsNot Nothing Then
-                If oCpuKey.GetValue("ProcessorNameString") IsNot Nothing Then
-                    LogToFileWithoutCheck("Processor Name : " & oCpuKey.GetValue("ProcessorNameString"))
+            Using oCpuKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Hardware\Description\System\CentralProcessor\0", Microsoft.Win32.RegistryKeyPermissionCheck.ReadSubTree)
+                If oCpuKey IsNot Nothing Then
+                    If oCpuKey.GetValue("ProcessorNameString") IsNot Nothing Then
+                        LogToFileWithoutCheck("Processor Name : " & oCpuKey.GetValue("ProcessorNameString"))
+                    End If
                 End If
-            End If
+            End Using
         Catch ex As Exception
             LogToFileWithoutCheck(ex.ToString)
         End Try
 
 
         Try
-            Dim osSearcher As New ManagementObjectSearcher("Select * from Win32_OperatingSystem")
+            Using osSearcher As New ManagementObjectSearcher("Select * from Win32_OperatingSystem")
 
-            For Each osInfo As ManagementObject In osSearcher.Get()
-                If osInfo("TotalVisibleMemorySize") IsNot Nothing Then
+                For Each osInfo As ManagementObject In osSearcher.Get()
+                    If osInfo("TotalVisibleMemorySize") IsNot Nothing Then
 
-                    ' WMI reports TotalVisibleMemorySize in kilobytes, so two divisions by 1024
-                    ' give gigabytes; 16646144 KB becomes 15.87 GB.
-                    Dim TotalPhysicalMemory = System.Math.Round((Convert.ToDouble(osInfo("TotalVisibleMemorySize"))) / 1024 / 1024, 2)
-                    LogToFileWithoutCheck("Usable RAM  :  " & TotalPhysicalMemory & " GB")
-                End If
-            Next
+                        ' WMI reports TotalVisibleMemorySize in kilobytes, so two divisions by 1024
+                        ' give gigabytes; 16646144 KB becomes 15.87 GB.
+                        Dim TotalPhysicalMemory = System.Math.Round((Convert.ToDouble(osInfo("TotalVisibleMemorySize"))) / 1024 / 1024, 2)
+                        LogToFileWithoutCheck("Usable RAM  :  " & TotalPhysicalMemory & " GB")
+                    End If
+                Next
+            End Using
         Catch ex As Exception
             LogToFileWithoutCheck(ex.ToString)
         End Try
@@ -111,44 +113,44 @@ Public Class NonMdiMain
             LogToFileWithoutCheck("64 Bit Registry :")
             ' Opening the base key with an explicit view bypasses WOW64 redirection, so the logged
             ' values do not depend on whether the process runs as 32 or 64 bit.
-            Dim localKey64 As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
-            Dim oCurrentVersionKey64 = localKey64.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion")
-            If oCurrentVersionKey64 IsNot Nothing Then
-                If oCurrentVersionKey64.GetValue("ProductName") IsNot Nothing Then
-                    LogToFileWithoutCheck(vbTab & "ProductName : " & oCurrentVersionKey64.GetValue("ProductName"))
+            Using localKey64 As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64), oCurrentVersionKey64 = localKey64.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion")
+                If oCurrentVersionKey64 IsNot Nothing Then
+                    If oCurrentVersionKey64.GetValue("ProductName") IsNot Nothing Then
+                        LogToFileWithoutCheck(vbTab & "ProductName : " & oCurrentVersionKey64.GetValue("ProductName"))
+                    End If
+                    If oCurrentVersionKey64.GetValue("DisplayVersion") IsNot Nothing Then
+                        LogToFileWithoutCheck(vbTab & "DisplayVersion : " & oCurrentVersionKey64.GetValue("DisplayVersion"))
+                    End If
+                    If oCurrentVersionKey64.GetValue("CurrentBuild") IsNot Nothing Then
+                        LogToFileWithoutCheck(vbTab & "CurrentBuild : " & oCurrentVersionKey64.GetValue("CurrentBuild"))
+                    End If
+                    If oCurrentVersionKey64.GetValue("UBR") IsNot Nothing Then
+                        LogToFileWithoutCheck(vbTab & "UBR : " & oCurrentVersionKey64.GetValue("UBR"))
+                    End If
                 End If
-                If oCurrentVersionKey64.GetValue("DisplayVersion") IsNot Nothing Then
-                    LogToFileWithoutCheck(vbTab & "DisplayVersion : " & oCurrentVersionKey64.GetValue("DisplayVersion"))
-                End If
-                If oCurrentVersionKey64.GetValue("CurrentBuild") IsNot Nothing Then
-                    LogToFileWithoutCheck(vbTab & "CurrentBuild : " & oCurrentVersionKey64.GetValue("CurrentBuild"))
-                End If
-                If oCurrentVersionKey64.GetValue("UBR") IsNot Nothing Then
-                    LogToFileWithoutCheck(vbTab & "UBR : " & oCurrentVersionKey64.GetValue("UBR"))
-                End If
-            End If
+            End Using
         Catch ex As Exception
             LogToFileWithoutCheck(ex.ToString)
         End Try
 
         Try
             LogToFileWithoutCheck("32 Bit Registry :")
-            Dim localKey32 As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32)
-            Dim oCurrentVersionKey32 = localKey32.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion")
-            If oCurrentVersionKey32 IsNot Nothing Then
-                If oCurrentVersionKey32.GetValue("ProductName") IsNot Nothing Then
-                    LogToFileWithoutCheck(vbTab & "ProductName : " & oCurrentVersionKey32.GetValue("ProductName"))
+            Using localKey32 As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32), oCurrentVersionKey32 = localKey32.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion")
+                If oCurrentVersionKey32 IsNot Nothing Then
+                    If oCurrentVersionKey32.GetValue("ProductName") IsNot Nothing Then
+                        LogToFileWithoutCheck(vbTab & "ProductName : " & oCurrentVersionKey32.GetValue("ProductName"))
+                    End If
+                    If oCurrentVersionKey32.GetValue("DisplayVersion") IsNot Nothing Then
+                        LogToFileWithoutCheck(vbTab & "DisplayVersion : " & oCurrentVersionKey32.GetValue("DisplayVersion"))
+                    End If
+                    If oCurrentVersionKey32.GetValue("CurrentBuild") IsNot Nothing Then
+                        LogToFileWithoutCheck(vbTab & "CurrentBuild : " & oCurrentVersionKey32.GetValue("CurrentBuild"))
+                    End If
+                    If oCurrentVersionKey32.GetValue("UBR") IsNot Nothing Then
+                        LogToFileWithoutCheck(vbTab & "UBR : " & oCurrentVersionKey32.GetValue("UBR"))
+                    End If
                 End If
-                If oCurrentVersionKey32.GetValue("DisplayVersion") IsNot Nothing Then
-                    LogToFileWithoutCheck(vbTab & "DisplayVersion : " & oCurrentVersionKey32.GetValue("DisplayVersion"))
-                End If
-                If oCurrentVersionKey32.GetValue("CurrentBuild") IsNot Nothing Then
-                    LogToFileWithoutCheck(vbTab & "CurrentBuild : " & oCurrentVersionKey32.GetValue("CurrentBuild"))
-                End If
-                If oCurrentVersionKey32.GetValue("UBR") IsNot Nothing Then
-                    LogToFileWithoutCheck(vbTab & "UBR : " & oCurrentVersionKey32.GetValue("UBR"))
-                End If
-            End If
+            End Using
 
         Catch ex As Exception
             LogToFileWithoutCheck(ex.ToString)
@@ -380,12 +382,14 @@ Public Class NonMdiMain
     End Sub
 
     Private Sub NonMdiMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        ' The bounds are saved even in auto-move mode, where the next load ignores them.
+        ' The bounds are saved even in auto-move mode, where the next load ignores them. A
+        ' minimized or maximized window saves its restore bounds, the ones Normal goes back to.
+        Dim oBounds As Rectangle = If(WindowState = FormWindowState.Normal, Me.Bounds, Me.RestoreBounds)
         SetUserSetting("NonMdiMain", "WindowState", CInt(WindowState))
-        SetUserSetting("NonMdiMain", "Left", Me.Left)
-        SetUserSetting("NonMdiMain", "Top", Me.Top)
-        SetUserSetting("NonMdiMain", "Width", Me.Width)
-        SetUserSetting("NonMdiMain", "Height", Me.Height)
+        SetUserSetting("NonMdiMain", "Left", oBounds.Left)
+        SetUserSetting("NonMdiMain", "Top", oBounds.Top)
+        SetUserSetting("NonMdiMain", "Width", oBounds.Width)
+        SetUserSetting("NonMdiMain", "Height", oBounds.Height)
 
         ' Only the trend and snapshot screens keep their state between sessions.
         If sActiveScreen = "TrendMain" Then

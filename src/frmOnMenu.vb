@@ -60,15 +60,16 @@ Public Class frmOnMenu
         ' unchanged.
         If IO.File.Exists(filePath) Then
             ComboBox1.Items.Clear()
-            Dim parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(filePath)
-            parser.Delimiters = New String() {"="}
-            Dim currentRecord() As String
-            While Not parser.EndOfData
-                currentRecord = parser.ReadFields()
-                ' Only the first two fields are kept. A line with no "=" yields one field and
-                ' fails here.
-                ComboBox1.Items.Add(currentRecord(0) & "=" & currentRecord(1))
-            End While
+            Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(filePath)
+                parser.Delimiters = New String() {"="}
+                Dim currentRecord() As String
+                While Not parser.EndOfData
+                    currentRecord = parser.ReadFields()
+                    ' Only the first two fields are kept. A line with no "=" yields one field and
+                    ' is skipped.
+                    If currentRecord.Length > 1 Then ComboBox1.Items.Add(currentRecord(0) & "=" & currentRecord(1))
+                End While
+            End Using
         End If
     End Sub
 
