@@ -89,7 +89,7 @@ Public Class NonMdiMainTests
     <Fact>
     Public Sub CtrlPSavesAPictureBesideTheLog()
         Using oMain As NonMdiMain = ShowMain()
-            GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(oMain, {New KeyEventArgs(Keys.Control Or Keys.P)})
+            CallPrivate(oMain, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.P))
         End Using
         Dim sPicture As String = IO.Directory.GetFiles(sLogFolder, "*.png").Single()
         Using oPicture As New Drawing.Bitmap(sPicture)
