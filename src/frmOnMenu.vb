@@ -44,13 +44,9 @@ Public Class frmOnMenu
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Dim sExpression As String = ""
-
         ' Only the text before the first "=" is evaluated; an item without "=" is used whole.
         Dim A = Split(ComboBox1.Text, "=")
-        sExpression = A(0)
-
-        txtExpression.Text = sExpression
+        txtExpression.Text = A(0)
         TestParser(txtExpression.Text)
     End Sub
 
@@ -94,7 +90,7 @@ Public Class frmOnMenu
 #Region "Test Parser Live With Uhmic"
     Private Function GetTagLive(ByVal sTagName As String, ByVal oParm As Object) As Tag
         Dim oTag As New Tag
-        oTag.Value = CDbl("0")
+        oTag.Value = 0
         oTag.CCError = PriorityOneSolutionsCommon.CustomControlError.ccNoError
         ' Every enabled Prophecy_OPC server is queried and the last one enumerated wins. With no
         ' such server the value stays 0.
@@ -102,8 +98,7 @@ Public Class frmOnMenu
             If enumVal.Value.Enabled Then
                 Select Case enumVal.Value.RegistryServerType
                     Case PriorityOneSolutionsCommon.CommonGlobal.RegistryServerType.Prophecy_OPC
-                        Dim val As Double = CDbl(enumVal.Value.oUHMIClient.GetScaledTagValue(sTagName))
-                        oTag.Value = val
+                        oTag.Value = enumVal.Value.oUHMIClient.GetScaledTagValue(sTagName)
                 End Select
             End If
         Next
