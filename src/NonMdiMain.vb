@@ -92,7 +92,7 @@ Public Class NonMdiMain
 
                         ' WMI reports TotalVisibleMemorySize in kilobytes, so two divisions by 1024
                         ' give gigabytes; 16646144 KB becomes 15.87 GB.
-                        Dim TotalPhysicalMemory = System.Math.Round((Convert.ToDouble(osInfo("TotalVisibleMemorySize"))) / 1024 / 1024, 2)
+                        Dim TotalPhysicalMemory = System.Math.Round(Convert.ToDouble(osInfo("TotalVisibleMemorySize")) / 1024 / 1024, 2)
                         LogToFileWithoutCheck("Usable RAM  :  " & TotalPhysicalMemory & " GB")
                     End If
                 Next
@@ -694,7 +694,7 @@ Public Class NonMdiMain
         ' Rnd is below 1, so Floor(60 * Rnd) is 0 to 59 and the next switch comes 120 to 179
         ' seconds later; Rnd = 0.5 gives 150000 ms. The first switch uses the designer interval of
         ' 5000 ms.
-        tmrSwitchScreens.Interval = 120000 + 1000 * (CInt(Math.Floor(60 * Rnd)) + 0)
+        tmrSwitchScreens.Interval = 120000 + 1000 * CInt(Math.Floor(60 * Rnd))
         Console.WriteLine("tmrSwitchScreens.interval=" & tmrSwitchScreens.Interval)
 
     End Sub
